@@ -8,14 +8,6 @@ Imports Cylaza.Sysatro.CAS.Domain
 Public Class BusinessLayerTests
     Private ReadOnly _bll As New IPSurgeryRequestBLL
 
-    Private Shared Function Item(ByVal surgeryCode As String, ByVal surgeons As String(), ByVal anaesthetists As String(), Optional ByVal reqNo As String = "",
-                                 Optional ByVal saved As Boolean = False, Optional ByVal ipNo As String = "IP5001", Optional ByVal ptNo As String = "PT1001") As IPSurgeryRequestDto
-        Return New IPSurgeryRequestDto With {.ReqNo = reqNo, .IpNo = ipNo, .PatientNo = ptNo, .SurDate = New Date(2027, 1, 5, 14, 30, 0),
-            .SurTypeCode = "ST01", .SurgeryCode = surgeryCode, .AnsTypeCode = "AT01", .SurPriority = "H", .Remarks = "fasting",
-            .ReqDocCode = "D001", .UserCode = "U1", .OuCode = "OU01", .MultiHospitalCode = "H01", .Saved = saved,
-            .SurDoctorCode = New List(Of String)(surgeons), .AnaesDoctorCode = New List(Of String)(anaesthetists)}
-    End Function
-
     ''' <summary>The rows of a request as the page holds them: copied by ItemArray into its own item table.</summary>
     Private Function PageRows(ByVal reqNo As String) As DataRow()
         ' (a constructed Page would switch the test's configuration to System.Web's)
@@ -27,13 +19,6 @@ Public Class BusinessLayerTests
             all.Rows.Add(dr.ItemArray)
         Next
         Return all.Select("ReqNo='" & reqNo & "'", "Slno")
-    End Function
-
-    Private Function NewRequest(ParamArray items() As IPSurgeryRequestDto) As String
-        Dim before = Db.Scalar("SELECT count(*) FROM surgery_request")
-        Assert.Equal(True, _bll.SaveSurgeryRequest(New List(Of IPSurgeryRequestDto)(items)))
-        Assert.Equal(before + 1, Db.Scalar("SELECT count(*) FROM surgery_request"))
-        Return Db.Scalar("SELECT max(req_no::int)::text FROM surgery_request")
     End Function
 
     <Fact>
