@@ -29,7 +29,11 @@ Public Module Db
         Dim before = Db.Scalar("SELECT count(*) FROM surgery_request")
         Assert.Equal(True, New IPSurgeryRequestBLL().SaveSurgeryRequest(New List(Of IPSurgeryRequestDto)(items)))
         Assert.Equal(before + 1, Db.Scalar("SELECT count(*) FROM surgery_request"))
-        Return Db.Scalar("SELECT max(req_no::int)::text FROM surgery_request")
+        Return LastReqNo()
+    End Function
+
+    Public Function LastReqNo() As String
+        Return Scalar("SELECT max(req_no::int)::text FROM surgery_request")
     End Function
 
     Public Function Slno(ByVal reqNo As String, ByVal surgeryCode As String) As String

@@ -28,7 +28,7 @@ Public Class SurgeryRequestPageTests
         site.Click("btnaddans", row)
     End Sub
 
-    Private Shared Function Doctors(ByVal site As SiteClient, ByVal label As String) As String()
+    Private Shared Function Labels(ByVal site As SiteClient, ByVal label As String) As String()
         Return Regex.Matches(site.Html, "id=""[^""]*_" & label & "[^""]*""[^>]*>([^<]*)<").Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToArray
     End Function
 
@@ -40,10 +40,6 @@ Public Class SurgeryRequestPageTests
         site.SetValue("TxtAnsType", "Spinal Anaesthesia", row)
         site.SetValue("hidAnsTypeCode", "AT02", row)
     End Sub
-
-    Private Shared Function LastReqNo() As String
-        Return Db.Scalar("SELECT max(req_no::int)::text FROM surgery_request")
-    End Function
 
     Private Shared Function Stored(ByVal reqNo As String) As String
         Return Db.Scalar("SELECT string_agg(i.surgery_code || ' ' || i.priority || ' ' || i.remarks || ' ' || to_char(i.surgery_date, 'YYYY-MM-DD HH24:MI') || ' ' || " &
@@ -108,13 +104,13 @@ Public Class SurgeryRequestPageTests
 
         AddRow(site, "ST01", "General Surgery", "SU011", "Appendectomy")
         AddRow(site, "ST02", "Orthopaedic Surgery", "SU021", "Knee Replacement")
-        Assert.Equal({"General Surgery", "Orthopaedic Surgery"}, Doctors(site, "lblSurType"))
-        Assert.Equal({"Appendectomy", "Knee Replacement"}, Doctors(site, "lblSurName"))
+        Assert.Equal({"General Surgery", "Orthopaedic Surgery"}, Labels(site, "lblSurType"))
+        Assert.Equal({"Appendectomy", "Knee Replacement"}, Labels(site, "lblSurName"))
         Assert.Equal({"SU011", "SU021"}, {site.Value("hidSurNameCode", 0), site.Value("hidSurNameCode", 1)})
 
         AddRow(site, "ST01", "General Surgery", "SU011", "Appendectomy")
         Assert.True(site.Warned("Surgery Already Added"))
-        Assert.Equal(2, Doctors(site, "lblSurName").Length)
+        Assert.Equal(2, Labels(site, "lblSurName").Length)
     End Sub
 
     <Fact>
@@ -124,7 +120,7 @@ Public Class SurgeryRequestPageTests
         For Each code In {"D002", "D003", "D004", "D005", "D006"}
             AddSurgeon(site, "Dr " & code, code)
         Next
-        Assert.Equal({"Dr D002", "Dr D003", "Dr D004", "Dr D005", "Dr D006"}, Doctors(site, "lblSurgeonName"))
+        Assert.Equal({"Dr D002", "Dr D003", "Dr D004", "Dr D005", "Dr D006"}, Labels(site, "lblSurgeonName"))
 
         AddSurgeon(site, "Dr. Gopal Nair", "D007")
         Assert.True(site.Warned("Maximum 5 doctors are Allowed "))
@@ -134,7 +130,7 @@ Public Class SurgeryRequestPageTests
         Assert.True(site.Warned("Doctor Not Exists"))
         AddSurgeon(site, "", "D008")
         Assert.True(site.Warned("Please Add A Doctor"))
-        Assert.Equal(5, Doctors(site, "lblSurgeonName").Length)
+        Assert.Equal(5, Labels(site, "lblSurgeonName").Length)
     End Sub
 
     <Fact>
@@ -143,7 +139,7 @@ Public Class SurgeryRequestPageTests
         AddRow(site, "ST01", "General Surgery", "SU011", "Appendectomy")
         AddAnaesthetist(site, "Dr. Divya Menon", "D004")
         AddAnaesthetist(site, "Dr. Eapen George", "D005")
-        Assert.Equal({"Dr. Divya Menon", "Dr. Eapen George"}, Doctors(site, "lblAnesthetistname"))
+        Assert.Equal({"Dr. Divya Menon", "Dr. Eapen George"}, Labels(site, "lblAnesthetistname"))
 
         AddAnaesthetist(site, "Dr. Gopal Nair", "D007")
         Assert.True(site.Warned("Maximum 2 doctors are Allowed "))
@@ -153,7 +149,7 @@ Public Class SurgeryRequestPageTests
         Assert.True(site.Warned("Doctor Not Exists"))
         AddAnaesthetist(site, "", "D008")
         Assert.True(site.Warned("Please Add A Doctor "))
-        Assert.Equal(2, Doctors(site, "lblAnesthetistname").Length)
+        Assert.Equal(2, Labels(site, "lblAnesthetistname").Length)
     End Sub
 
     <Fact>
@@ -167,8 +163,8 @@ Public Class SurgeryRequestPageTests
 
         site.ClickImage("ImgSDelete", 0)
         site.ClickImage("imgaDelete", 1)
-        Assert.Equal({"Dr. Charles Mathew"}, Doctors(site, "lblSurgeonName"))
-        Assert.Equal({"Dr. Divya Menon"}, Doctors(site, "lblAnesthetistname"))
+        Assert.Equal({"Dr. Charles Mathew"}, Labels(site, "lblSurgeonName"))
+        Assert.Equal({"Dr. Divya Menon"}, Labels(site, "lblAnesthetistname"))
     End Sub
 
     <Fact>
@@ -233,9 +229,9 @@ Public Class SurgeryRequestPageTests
         site.Click("btnView")
         site.ClickImage(Regex.Match(site.PreviousRow(Slno(reqNo, "SU012")), "name=""([^""]*\$imgView)""").Groups(1).Value)
 
-        Assert.Equal({"Hernia Repair"}, Doctors(site, "lblSurName"))
-        Assert.Equal({"Dr. Beena Thomas", "Dr. Charles Mathew"}, Doctors(site, "lblSurgeonName"))
-        Assert.Equal({"Dr. Divya Menon", "Dr. Eapen George"}, Doctors(site, "lblAnesthetistname"))
+        Assert.Equal({"Hernia Repair"}, Labels(site, "lblSurName"))
+        Assert.Equal({"Dr. Beena Thomas", "Dr. Charles Mathew"}, Labels(site, "lblSurgeonName"))
+        Assert.Equal({"Dr. Divya Menon", "Dr. Eapen George"}, Labels(site, "lblAnesthetistname"))
         Assert.Equal({"H", "05/01/2027 02:30:00 PM", reqNo, "General Anaesthesia"},
                      {site.Value("DdlSurPriority"), site.Fields("txtSurDate"), site.Fields("hidPrevSlno"), site.Value("TxtAnsType")})
 
