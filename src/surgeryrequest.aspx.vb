@@ -177,9 +177,9 @@ Partial Class NS_SurgeryRequest
             If Ptnumber.Trim.Length > 0 Then
                 dtPt = Ptbll.GetPatientById(Ptnumber, "", "", "", "")
                 Div_Patient_ID.InnerText = Ptnumber
+                Div_IP_Number.InnerText = IpNumber
                 PatientName = StrConv(dtPt.Rows(0)("PTC_TITLE").ToString.Replace(".", "") & ". " & dtPt.Rows(0)("PTC_PTNAME"), VbStrConv.ProperCase)
                 Div_Admission_Date.InnerText = AdmitDate
-                Div_IP_Number.InnerText = IpNumber
 
 
                 Select Case dtPt.Rows(0)("PTC_SEX")
@@ -216,7 +216,7 @@ Partial Class NS_SurgeryRequest
                     End If
                     Gender &= dtPt.Rows(0)("PTN_DAYAGE") & "D"
                 End If
-                Div_Patient_Name.InnerHtml = PatientName & "&nbsp;,&nbsp;  <span>" & Gender & "</span>"
+                Div_Patient_Name.InnerHtml = System.Web.HttpUtility.HtmlEncode(PatientName) & "&nbsp;,&nbsp;  <span>" & Gender & "</span>"
             End If
 
             Dim genfun As New GenFunction
@@ -383,6 +383,7 @@ Partial Class NS_SurgeryRequest
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , " & _
                                  "Exception: " & ex.Message & " " & _
                                  "Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Error','Surgery Request Not Saved/Edited');", False)
         End Try
 
     End Sub
@@ -1146,7 +1147,7 @@ Partial Class NS_SurgeryRequest
 
                 End With
 
-                _genFun.RunScript(Me, "Confirmation('" & str & "');", True)
+                _genFun.RunScript(Me, "Confirmation('" & System.Web.HttpUtility.JavaScriptStringEncode(str) & "');", True)
 
         End Select
     End Sub

@@ -74,6 +74,11 @@ Public Class SurgeryRequestPageTests
         ' an infant's age has no years
         site.Open("/NS/SurgeryRequest.aspx?Pt_No=PT1003&IpNo=IP5002&AdmitDate=&DoCode=")
         Assert.Contains("<span>Female 4M 12D</span>", site.Html)
+
+        ' a name is shown as text, brackets and all
+        Db.Scalar("INSERT INTO patient VALUES ('PT1004', 'Baby', 'ANU <TWIN 1>', 'F', current_date - 3) ON CONFLICT DO NOTHING")
+        site.Open("/NS/SurgeryRequest.aspx?Pt_No=PT1004&IpNo=&AdmitDate=&DoCode=")
+        Assert.Contains(">Baby. Anu &lt;Twin 1&gt;&nbsp;,", site.Html)
     End Sub
 
     <Fact>
@@ -90,6 +95,14 @@ Public Class SurgeryRequestPageTests
 
         site.Click("btnView")
         Assert.Contains("Cholecystectomy", site.PreviousRow(Slno(reqNo, "SU013")))
+
+        ' a number that finds nobody leaves no admission to save against
+        site.Fields("txtpatientId") = "PT9999"
+        site.Click("btnsearch")
+        site.Fields("txtSurDate") = "22/01/2027 04:30:00 PM"
+        AddFullRow(site, "SU011", "Appendectomy", 0)
+        site.Click("btSave")
+        Assert.Contains("ShowError('Error','Surgery Request Not Saved/Edited, Patient is Not Admitted');", site.Html)
     End Sub
 
     <Fact>
@@ -247,12 +260,16 @@ Public Class SurgeryRequestPageTests
 
     <Fact>
     Public Sub DeleteARequest()
-        Dim reqNo = NewRequest(Item("SU021", {"D002"}, {"D004"}))
+        Db.Scalar("INSERT INTO surgery VALUES ('SU024', 'Baker''s Cyst Excision', 'ST02') ON CONFLICT DO NOTHING")
+        Dim reqNo = NewRequest(Item("SU021", {"D002"}, {"D004"}), Item("SU024", {"D002"}, {"D004"}))
         Dim slno = Db.Slno(reqNo, "SU021")
         Dim site = SiteClient.SignedIn()
         site.Click("btnView")
         site.ClickImage(Regex.Match(site.PreviousRow(slno), "name=""([^""]*\$ImgbtnDel)""").Groups(1).Value)
         Assert.Contains("Confirmation('Are you sure to Delete Surgery Request No:" & reqNo & ", Surgery:Knee Replacement');", site.Html)
+        ' an apostrophe in the surgery name stays inside the script's string
+        site.ClickImage(Regex.Match(site.PreviousRow(Db.Slno(reqNo, "SU024")), "name=""([^""]*\$ImgbtnDel)""").Groups(1).Value)
+        Assert.Contains("Confirmation('Are you sure to Delete Surgery Request No:" & reqNo & ", Surgery:Baker\u0027s Cyst Excision');", site.Html)
 
         site.DoPostBack("btnCancel")
         Assert.Contains("$('#divMessage').html('Surgery Request Deleted Successfully')", site.Html)
