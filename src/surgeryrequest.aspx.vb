@@ -1081,15 +1081,15 @@ Partial Class NS_SurgeryRequest
         Select Case e.CommandName
             Case "ViewRow"
 
-                Dim RwSlno As String, SurgeryDate As String, DocName As String, DocCode As String
+                Dim ReqNo As String, SurgeryDate As String, DocName As String, DocCode As String
                 Dim AnsType As String, AnsCode As String, Remarks As String
-                Dim SurPriority As String, Savtype As String, SurgeryName As String
+                Dim SurPriority As String, ItemSlno As String, SurgeryName As String
                 Dim SurgeryCode As String, SurgeryType As String, SurgeryTypeCode As String
                 Dim Surgen1 As String, Surgen2 As String, Surgen3 As String, Surgen4 As String
                 Dim Surgen5 As String, AnsDoc1 As String, AnsDoc2 As String, Sur1 As String, Sur2 As String, Sur3 As String, Sur4 As String, Sur5 As String, Ans1 As String, Ans2 As String
 
 
-                RwSlno = CType(e.CommandArgument.ToString, String)
+                ReqNo = e.CommandArgument.ToString
                 SurgeryDate = CType(e.Item.FindControl("hidSurgeryDate"), HtmlInputHidden).Value
                 SurgeryName = e.CommandSource.Attributes("data-SurName").ToString
                 SurgeryCode = CType(e.Item.FindControl("hdnSurgeryCode"), HtmlInputHidden).Value
@@ -1117,9 +1117,9 @@ Partial Class NS_SurgeryRequest
                 Ans1 = CType(e.Item.FindControl("hidAnsDocName1"), HtmlInputHidden).Value
                 AnsDoc2 = CType(e.Item.FindControl("hidAnsDocCode2"), HtmlInputHidden).Value
                 Ans2 = CType(e.Item.FindControl("hidAnsDocName2"), HtmlInputHidden).Value
-                Savtype = e.CommandSource.Attributes("data-slno").ToString
-                _DtAllData.Rows.Add(Savtype, RwSlno, SurgeryName, SurgeryCode, SurgeryType, SurgeryTypeCode, DocCode, DocName, SurPriority, AnsType, SurgeryDate, AnsCode, Remarks, 1, 0, Surgen1, Sur1, Surgen2, Sur2, Surgen3, Sur3, Surgen4, Sur4, Surgen5, Sur5, AnsDoc1, Ans1, AnsDoc2, Ans2)
-                LoadPatientInfo(SurgeryDate, RwSlno, "")
+                ItemSlno = e.CommandSource.Attributes("data-slno").ToString
+                _DtAllData.Rows.Add(ItemSlno, ReqNo, SurgeryName, SurgeryCode, SurgeryType, SurgeryTypeCode, DocCode, DocName, SurPriority, AnsType, SurgeryDate, AnsCode, Remarks, 1, 0, Surgen1, Sur1, Surgen2, Sur2, Surgen3, Sur3, Surgen4, Sur4, Surgen5, Sur5, AnsDoc1, Ans1, AnsDoc2, Ans2)
+                LoadPatientInfo(SurgeryDate, ReqNo, "")
                 FillRepeater(_DtAllData)
                 RptItemDetails.Visible = False
 
