@@ -288,19 +288,19 @@ Partial Class NS_SurgeryRequest
                         dto.SurgeryCode = CType(.Items(i).FindControl("hidSurNameCode"), HtmlInputHidden).Value
                         dto.SurPriority = CType(.Items(i).FindControl("DdlSurPriority"), DropDownList).SelectedValue
                         dto.Remarks = CType(.Items(i).FindControl("txtremarks"), HtmlTextArea).Value
-                        dto.IpNo = Div_IP_Number.InnerText.Trim().ToString
-                        dto.PatientNo = Div_Patient_ID.InnerText.Trim().ToString
+                        dto.IpNo = Div_IP_Number.InnerText.Trim()
+                        dto.PatientNo = Div_Patient_ID.InnerText.Trim()
                         dto.UserCode = Session("UserCode").ToString
                         If Not IsNothing(Session("OutletCode")) Then
                             dto.OuCode = Session("OutletCode").ToString
                         ElseIf Not IsNothing(Request("ou_code")) AndAlso Request("ou_code").Length > 0 Then
-                            dto.OuCode = Request("ou_code").Trim.ToString
+                            dto.OuCode = Request("ou_code").Trim
                         End If
 
-                        If Request("DoCode").ToString.Length > 0 Then
-                            dto.ReqDocCode = Request("DoCode").ToString
+                        If Request("DoCode").Length > 0 Then
+                            dto.ReqDocCode = Request("DoCode")
                         Else
-                            dto.ReqDocCode = hiddocode.Value.ToString
+                            dto.ReqDocCode = hiddocode.Value
                         End If
 
                         dto.MultiHospitalCode = Session("HoCode").ToString
