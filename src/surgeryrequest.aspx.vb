@@ -154,7 +154,7 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Private Sub LoadPatientInfo(Optional ByVal SurgeryDate As String = "", Optional ByVal Reqno As String = "", Optional ByVal Removed As String = "", Optional Ptno As String = "")
-        Dim Ptnumber As String, AdmitDate As String, DocCode As String, IpNumber As String = "", Doctorname As String = "", Bedno As String, AdmisReason As String, NursStation As String = "", Gender As String = "", PatientName As String, RTypeCode As String, RoomDesc As String
+        Dim Ptnumber As String, AdmitDate As String, IpNumber As String = "", Doctorname As String = "", Bedno As String, NursStation As String = "", Gender As String = "", PatientName As String, RTypeCode As String, RoomDesc As String
         Dim dtPt As New DataTable
         Dim dtIN As New DataTable
         Dim Ptbll As New PatientBLL()
@@ -164,7 +164,6 @@ Partial Class NS_SurgeryRequest
             Ptnumber = Request("Pt_No")
             IpNumber = Request("IpNo")
             AdmitDate = Request("AdmitDate")
-            DocCode = Request("DoCode")
         Else
             Ptnumber = Ptno
             Dim dr As DataRow() = InptBLL.GetInPatientList("", "", False, DateTime.MinValue, False, "", "", "", False, "").Select("[pt_no]='" & Ptnumber.Replace("'", "''") & "'")
@@ -219,9 +218,6 @@ Partial Class NS_SurgeryRequest
                 Div_Patient_Name.InnerHtml = System.Web.HttpUtility.HtmlEncode(PatientName) & "&nbsp;,&nbsp;  <span>" & Gender & "</span>"
             End If
 
-            Dim genfun As New GenFunction
-            Dim dteAdmitDate1 As Date = Nothing
-            Dim IsAdminDth As Boolean = False
             If IpNumber.Length > 0 Then
                 dtIN = InptBLL.GetPatientBedInfoById(IpNumber, "")
                 Div_Admission_Date.InnerText = _genFun.GetDateString(dtIN.Rows(0)("Admission_Date"), "dd/MM/yyyy hh:mm:ss tt")
@@ -514,8 +510,8 @@ Partial Class NS_SurgeryRequest
         dtSur = New DataTable
         Dim newSur As ArrayList = New ArrayList
 
-        Dim rwSur As DataRow, SurCount As Integer = 0
-        Dim rwSurgen As DataRow, SurgenCount As Integer
+        Dim rwSur As DataRow
+        Dim rwSurgen As DataRow
         Dim ItemSlno As Integer = 0
 
 
@@ -594,7 +590,6 @@ Partial Class NS_SurgeryRequest
                         _DtSurSet.Tables.Add(_DtSurSub)
 
                         With repAns
-                            SurgenCount = 0
                             For l = 0 To repAns.Items.Count - 1
                                 rwSur = _DtAnsSub.NewRow()
                                 rwSur("DAnsName") = CType(.Items(l).FindControl("lblAnesthetistname"), Label).Text
@@ -826,7 +821,6 @@ Partial Class NS_SurgeryRequest
             Dim rwSurSub, rwAnsSub As DataRow
             Dim dv As DataView
             Dim SurConcat As DataTable, AnsConcat As DataTable
-            Dim reqno As String
             Dim newrwSur, newrwAns As DataRow
             Dim rptAns As New Repeater
             Dim rptSurgn As New Repeater
@@ -873,8 +867,6 @@ Partial Class NS_SurgeryRequest
                 newdtAns.Columns.Add("DAnsCode")
                 newdtAns.Columns.Add("ItemSlno")
                 newdtAns.Columns.Add("Removed")
-
-                reqno = _DtAllData.Rows(0)("ReqNo").ToString
 
 
                 dv = New DataView(_DtAllData)
@@ -938,7 +930,6 @@ Partial Class NS_SurgeryRequest
         Dim _genFun As New GenFunction
         Dim rwsur As DataRow
         Dim rptSurgn As New Repeater
-        Dim itmSLno As Integer
         _genFun.RunScript(Me, "DrawPicker();", False)
 
         rptSurgn = CType(source, Repeater)
@@ -946,8 +937,6 @@ Partial Class NS_SurgeryRequest
         _DtSurgn.Columns.Add("DSurCode")
         _DtSurgn.Columns.Add("ItemSlno")
         _DtSurgn.Columns.Add("Removed")
-
-        itmSLno = 0
 
         Select Case e.CommandName
 
@@ -965,7 +954,6 @@ Partial Class NS_SurgeryRequest
                                 rwsur("Removed") = CType(.Items(i).FindControl("hidSurRemoved"), HtmlInputHidden).Value
                             End If
                             rwsur("ItemSlno") = CType(.Items(i).FindControl("hidSurItemSlno"), HtmlInputHidden).Value
-                            itmSLno = rwsur("ItemSlno")
                             _DtSurgn.Rows.Add(rwsur)
 
                         End If
@@ -983,7 +971,6 @@ Partial Class NS_SurgeryRequest
         Dim _genFun As New GenFunction
         Dim rwsur As DataRow
         Dim rptAns As New Repeater
-        Dim itmSLno As Integer
         _genFun.RunScript(Me, "DrawPicker();", False)
         rptAns = CType(source, Repeater)
 
@@ -992,8 +979,6 @@ Partial Class NS_SurgeryRequest
         _DtAns.Columns.Add("DAnsCode")
         _DtAns.Columns.Add("ItemSlno")
         _DtAns.Columns.Add("Removed")
-
-        itmSLno = 0
 
         Select Case e.CommandName
 
@@ -1011,7 +996,6 @@ Partial Class NS_SurgeryRequest
                                 rwsur("Removed") = CType(.Items(i).FindControl("hidAnsRemoved"), HtmlInputHidden).Value
                             End If
                             rwsur("ItemSlno") = CType(.Items(i).FindControl("hidanItemSlno"), HtmlInputHidden).Value
-                            itmSLno = rwsur("ItemSlno")
                             _DtAns.Rows.Add(rwsur)
                         End If
                     Next
@@ -1025,9 +1009,6 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Private Sub RptSur_ItemDataBound(ByVal sender As Object, ByVal e As RepeaterItemEventArgs)
-        Dim rptS As New Repeater
-        rptS = sender
-
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
             If CType(e.Item.FindControl("hidSurRemoved"), HtmlInputHidden).Value = 1 Then
                 e.Item.Visible = False
@@ -1037,9 +1018,6 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Private Sub RptAns_ItemDataBound(ByVal sender As Object, ByVal e As RepeaterItemEventArgs)
-        Dim rptS As New Repeater
-        rptS = sender
-
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
             If CType(e.Item.FindControl("hidAnsRemoved"), HtmlInputHidden).Value = 1 Then
                 e.Item.Visible = False
