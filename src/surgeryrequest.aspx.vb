@@ -92,7 +92,6 @@ Partial Class NS_SurgeryRequest
             RptItemDetails.DataBind()
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , " & _
                                  "Exception: " & ex.Message & " " & _
                                  "Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -138,7 +137,7 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Private Sub ShowMessage(ByVal sMessage As String, Optional ByVal bAutoHide As Boolean = True)
-        Dim _genFun As New GenFunction, sFunc As String
+        Dim sFunc As String
 
         If sMessage = "" Then
             sFunc = "$('#divMessage').html('').hide();"
@@ -257,7 +256,6 @@ Partial Class NS_SurgeryRequest
             End If
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , " & _
                                  "Exception: " & ex.Message & " " & _
                                  "Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -375,7 +373,6 @@ Partial Class NS_SurgeryRequest
 
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , " & _
                                  "Exception: " & ex.Message & " " & _
                                  "Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -387,7 +384,6 @@ Partial Class NS_SurgeryRequest
     Private Function ValidatePage() As Boolean
         Dim rptSurgn As New Repeater
         Dim rptAns As New Repeater
-        Dim _genFun As New GenFunction
         If Request.QueryString("Pt_no").Trim.Length > 0 Then
             If Div_Patient_ID.InnerText.Trim.Length = 0 Then
             End If
@@ -504,7 +500,6 @@ Partial Class NS_SurgeryRequest
     Protected Sub RptAddSurgery_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs) Handles RptAddSurgery.ItemCommand
 
         Dim dtSur As DataTable
-        Dim _genFun As New GenFunction
         _genFun.RunScript(Me, "DrawPicker();", False)
 
         dtSur = New DataTable
@@ -927,7 +922,6 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Public Sub RptSur_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs)
-        Dim _genFun As New GenFunction
         Dim rwsur As DataRow
         Dim rptSurgn As New Repeater
         _genFun.RunScript(Me, "DrawPicker();", False)
@@ -968,7 +962,6 @@ Partial Class NS_SurgeryRequest
     End Sub
 
     Private Sub RptAns_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs)
-        Dim _genFun As New GenFunction
         Dim rwsur As DataRow
         Dim rptAns As New Repeater
         _genFun.RunScript(Me, "DrawPicker();", False)
@@ -1028,7 +1021,6 @@ Partial Class NS_SurgeryRequest
 
     Protected Sub btSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btSave.Click
         SaveSurgeryRequest()
-        Dim _genFun As New GenFunction
         _genFun.RunScript(Me, "DrawPicker();", False)
 
     End Sub
@@ -1049,12 +1041,10 @@ Partial Class NS_SurgeryRequest
     Protected Sub btnView_Click(sender As Object, e As EventArgs) Handles btnView.Click
         FillRepeater()
         RptItemDetails.Visible = True
-        Dim _genfun As New GenFunction
-        _genfun.RunScript(Me, "DrawPicker();", False)
+        _genFun.RunScript(Me, "DrawPicker();", False)
     End Sub
 
     Protected Sub RptItemDetails_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs) Handles RptItemDetails.ItemCommand
-        Dim _genFun As New GenFunction
         _genFun.RunScript(Me, "DrawPicker();", False)
         Select Case e.CommandName
             Case "ViewRow"
